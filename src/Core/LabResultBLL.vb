@@ -1,0 +1,4 @@
+Namespace Cylaza.Sysatro.CAS.Core
+    Public Class LabResultBLL
+    End Class
+End Namespace
