@@ -79,9 +79,9 @@ Public Module Db
         End Using
     End Function
 
-    ' A new patient booked for that day, whose time path has gone through the first steps (1 In ... 5 Surgery End).
+    ' A new patient (PT900001 on) booked for that day, whose time path has gone through the first steps (1 In ... 5 Surgery End).
     Public Function Book(day As Date, steps As Integer, Optional doCode As String = Nothing) As Booking
-        Dim n As Integer = Query("select coalesce(max(substr(pt_no, 3)::int), 0) + 1 from patients where pt_no ~ '^PT[0-9]{6}$'")
+        Dim n As Integer = Query("select coalesce(max(substr(pt_no, 3)::int), 900000) + 1 from patients where pt_no ~ '^PT9[0-9]{5}$'")
         Dim b As New Booking With {.PtNo = "PT" & n.ToString("000000"), .Name = "PATIENT " & n.ToString("000000"), .IpNo = "IP" & n}
         Query("insert into patients values (@p0, @p1)", b.PtNo, b.Name)
         b.TbSlno = Query("insert into theatre_booking (pt_no, ip_no, do_code, tbd_edddate) values (@p0, @p1, @p2, @p3) returning tb_slno", b.PtNo, b.IpNo, If(doCode, DBNull.Value), day.AddHours(9)).ToString()
