@@ -67,7 +67,11 @@ End Class
 
 ' The database that the site reads, to arrange what a test needs.
 Public Module Db
-    Public Const Reverter As String = "REVERTER"
+    ' A user given the right to revert.
+    Public Function Reverter() As String
+        Query("insert into user_menu_rights values ('H001', 'REVERTER', 'TH', 'S', 'ALLOW_REVERT_STATUS') on conflict do nothing")
+        Return "REVERTER"
+    End Function
 
     Public Function Query(sql As String, ParamArray values() As Object) As Object
         Using con As New NpgsqlConnection("Host=localhost;Database=his;Username=his;Password=his"), cmd As New NpgsqlCommand(sql, con)
@@ -86,7 +90,6 @@ Public Module Db
         Query("insert into patients values (@p0, @p1)", b.PtNo, b.Name)
         b.TbSlno = Query("insert into theatre_booking (pt_no, ip_no, do_code, tbd_edddate) values (@p0, @p1, @p2, @p3) returning tb_slno", b.PtNo, b.IpNo, If(doCode, DBNull.Value), day.AddHours(9)).ToString()
         Query("insert into theatre_time_path (tb_slno, td_code) select @p0, 'TS' || g from generate_series(1, @p1) g", CInt(b.TbSlno), steps)
-        Query("insert into user_menu_rights values ('H001', @p0, 'TH', 'S', 'ALLOW_REVERT_STATUS') on conflict do nothing", Reverter)
         Return b
     End Function
 
