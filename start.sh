@@ -14,9 +14,13 @@ if [ -z "$(sql "select 1 from pg_database where datname = 'his'")" ]; then
 fi
 dotnet build -nologo -v q src/App.vbproj
 dotnet build -nologo -v q stubs/Login/Login.vbproj
-pkill -f fastcgi-mono-server4 || true
+pid=/tmp/theatre-fastcgi.pid
+if [ -f $pid ] && kill "$(cat $pid)" 2>/dev/null; then
+    while kill -0 "$(cat $pid)" 2>/dev/null; do sleep 0.2; done
+fi
 [ -f /tmp/theatre-nginx.pid ] && nginx -c /tmp/theatre-nginx.conf -s stop 2>/dev/null || true
 nohup fastcgi-mono-server4 /applications=/:"$root" /socket=tcp:127.0.0.1:9000 > /tmp/theatre-fastcgi.log 2>&1 &
+echo $! > $pid
 cat > /tmp/theatre-nginx.conf <<CONF
 pid /tmp/theatre-nginx.pid;
 error_log /tmp/theatre-nginx.log;
