@@ -243,7 +243,7 @@ Public Class InsideTheatreScreen
                     If _resultDt.Rows.Count > 0 Then
                         sb.AppendLine("<Ul style='white-space: nowrap;'>")
                         For Each dr As DataRow In _resultDt.Rows
-                            sb.AppendLine("<li><a href=""javascript:void(0)"" onclick=""javascript:InsertSurgenDoctor('" & dr("DOC_NAME").Replace("'", "\'") & "','" & dr("DO_CODE") & "','" & dr("SPECIALITY").Replace("'", "\'") & "');"">" & Regex.Replace(dr("DOC_NAME").ToString(), paramData("sFilter").Replace(".", "\."), "<span style='color:red'>" & paramData("sFilter") & "</span>", RegexOptions.IgnoreCase) & "</a></li>")
+                            sb.AppendLine("<li><a href=""javascript:void(0)"" onclick=""javascript:InsertSurgenDoctor('" & dr("DOC_NAME").Replace("'", "\'") & "','" & dr("DO_CODE") & "','" & dr("SPECIALITY").Replace("'", "\'") & "');"">" & Regex.Replace(dr("DOC_NAME").ToString(), Regex.Escape(paramData("sFilter")), "<span style='color:red'>" & HttpUtility.HtmlEncode(paramData("sFilter")) & "</span>", RegexOptions.IgnoreCase) & "</a></li>")
                         Next
                         sb.AppendLine("</Ul>")
 
@@ -259,7 +259,7 @@ Public Class InsideTheatreScreen
                     If _resultDt.Rows.Count > 0 Then
                         sb.AppendLine("<Ul style='white-space: nowrap;'>")
                         For Each dr As DataRow In _resultDt.Rows
-                            sb.AppendLine("<li><a href=""javascript:void(0)"" onclick=""javascript:InsertSurgenDoctor('" & dr("DOC_NAME").Replace("'", "\'") & "','" & dr("DO_CODE") & "','" & dr("SPECIALITY").Replace("'", "\'") & "');"">" & Regex.Replace(dr("DOC_NAME").ToString(), paramData("sFilter").Replace(".", "\."), "<span style='color:red'>" & paramData("sFilter") & "</span>", RegexOptions.IgnoreCase) & "</a></li>")
+                            sb.AppendLine("<li><a href=""javascript:void(0)"" onclick=""javascript:InsertSurgenDoctor('" & dr("DOC_NAME").Replace("'", "\'") & "','" & dr("DO_CODE") & "','" & dr("SPECIALITY").Replace("'", "\'") & "');"">" & Regex.Replace(dr("DOC_NAME").ToString(), Regex.Escape(paramData("sFilter")), "<span style='color:red'>" & HttpUtility.HtmlEncode(paramData("sFilter")) & "</span>", RegexOptions.IgnoreCase) & "</a></li>")
                         Next
                         sb.AppendLine("</Ul>")
 

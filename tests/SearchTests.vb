@@ -28,6 +28,8 @@ Public Class SearchTests
         Assert.Contains("SUR<span style='color:red'>geon " & doCode.ToLower() & "</span>", byName)
         Assert.Contains("InsertSurgenDoctor('SURGEON " & doCode & "'", page.Method("LoadAjax", New With {.paramData = New With {.Type = "PtList", .sFilter = doCode}}))
         Assert.Contains("No Data Found", page.Method("LoadAjax", New With {.paramData = New With {.Type = "Doctor", .sFilter = "no such doctor"}}))
+        Db.Query("update doctors set doc_name = 'EAR & NOSE ' || doc_name where do_code = @p0", doCode)
+        Assert.Contains("<span style='color:red'>ear &amp; nose</span> SURGEON " & doCode, page.Method("LoadAjax", New With {.paramData = New With {.Type = "Doctor", .sFilter = "ear & nose"}}))
         Assert.Contains("Session Expired", New Browser().Method("LoadAjax", New With {.paramData = New With {.Type = "Doctor", .sFilter = "geon"}}))
     End Sub
 
