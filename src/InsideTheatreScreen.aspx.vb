@@ -310,6 +310,7 @@ Public Class InsideTheatreScreen
     <WebMethod()> _
     Public Shared Function ConfimPreOP(ByVal PtNo As String, ByVal TbSlno As String) As String
         Try
+            If Len(HttpContext.Current.Session("UserCode")) <= 0 Then Return "Session Expired"
             Dim _TheaterBll As New TheaterBLL
             Dim StatusCode As String = ""
             Dim strFilter As String = " where upper(REPLACE(TDC_DESC, chr(32), '')) = 'PREOP' "
@@ -336,6 +337,7 @@ Public Class InsideTheatreScreen
     <WebMethod()> _
     Public Shared Function ConfimAnesthesiaStart(ByVal PtNo As String, ByVal TbSlno As String) As String
         Try
+            If Len(HttpContext.Current.Session("UserCode")) <= 0 Then Return "Session Expired"
             Dim _TheaterBll As New TheaterBLL
             Dim StatusCode As String = ""
             Dim strFilter As String = " where upper(REPLACE(TDC_DESC, chr(32), '')) = 'ANESTHESIASTART' "
@@ -361,6 +363,7 @@ Public Class InsideTheatreScreen
     <WebMethod()> _
     Public Shared Function ConfimSurgeryStart(ByVal PtNo As String, ByVal TbSlno As String) As String
         Try
+            If Len(HttpContext.Current.Session("UserCode")) <= 0 Then Return "Session Expired"
 
             Dim _TheaterBll As New TheaterBLL
             Dim StatusCode As String = ""
@@ -387,6 +390,7 @@ Public Class InsideTheatreScreen
     <WebMethod()> _
     Public Shared Function ConfimSurgeryEnd(ByVal PtNo As String, ByVal TbSlno As String) As String
         Try
+            If Len(HttpContext.Current.Session("UserCode")) <= 0 Then Return "Session Expired"
             Dim _TheaterBll As New TheaterBLL
             Dim StatusCode As String = ""
             Dim strFilter As String = " where upper(REPLACE(TDC_DESC, chr(32), '')) = 'SURGERYEND' "
@@ -413,9 +417,11 @@ Public Class InsideTheatreScreen
     Public Shared Function ConfimRevert(ByVal PtNo As String, ByVal RevertReason As String, ByVal TbSlno As String) As String
         Dim _genFn As New GenFunction
         Try
+            If Len(HttpContext.Current.Session("UserCode")) <= 0 Then Return "Session Expired"
+            If New MenuBLL().GetUserMenuData(HttpContext.Current.Session("HoCode"), HttpContext.Current.Session("UserCode"), HttpContext.Current.Session("UserName"), "TH", "S", "").Select("CMENU_UNIQUEID='ALLOW_REVERT_STATUS'").Count = 0 Then Return "Failure"
             Dim _TheaterBll As New TheaterBLL
-            Dim strCurrentFileName As String = System.IO.Path.GetFileName(System.Environment.GetCommandLineArgs(0))
-            Dim strlgnuser As String = System.Environment.UserName
+            Dim strCurrentFileName As String = System.IO.Path.GetFileName(HttpContext.Current.Request.FilePath)
+            Dim strlgnuser As String = HttpContext.Current.Session("UserCode")
             Dim strclientIPaddress As String = _genFn.GetClientIPAddress()
             Dim response As New Object()
             response = New TheaterBLL().SaveRevertReason_InsideTheatre(PtNo, RevertReason, TbSlno, strCurrentFileName, strlgnuser, strclientIPaddress)

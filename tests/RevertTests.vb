@@ -13,7 +13,7 @@ Public Class RevertTests
         Assert.Equal("success", Revert(page, booking, booking.TbSlno))
         page.Open()
         Assert.Equal("Surgery-Start", page.StepButton(booking.PtNo))
-        Assert.Matches("^TS4\|Wrong step pressed\|" & Environment.UserName & "\|(127\.0\.0\.1|::1)$", CStr(Db.Query("select td_code || '|' || reason || '|' || login_user || '|' || client_ip from theatre_revert_log where tb_slno = @p0", CInt(booking.TbSlno))))
+        Assert.Matches("^TS4\|Wrong step pressed\|InsideTheatreScreen\.aspx\|REVERTER\|(127\.0\.0\.1|::1)$", CStr(Db.Query("select td_code || '|' || reason || '|' || file_name || '|' || login_user || '|' || client_ip from theatre_revert_log where tb_slno = @p0", CInt(booking.TbSlno))))
     End Sub
 
     <Fact>
@@ -23,6 +23,13 @@ Public Class RevertTests
         Assert.Equal("success", Revert(page, booking, booking.TbSlno))
         page.Open()
         Assert.Null(page.Row(booking.PtNo))
+    End Sub
+
+    <Fact>
+    Public Sub Revert_WithoutTheRight_RevertsNothing()
+        Dim booking As Booking = Db.Book(Today, 2)
+        Assert.Equal("Failure", Revert(Browser.SignIn(), booking, booking.TbSlno))
+        Assert.Equal(2L, Db.Query("select count(*) from theatre_time_path where tb_slno = @p0", CInt(booking.TbSlno)))
     End Sub
 
     <Fact>

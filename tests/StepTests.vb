@@ -25,6 +25,13 @@ Public Class StepTests
     End Sub
 
     <Fact>
+    Public Sub Step_WithoutASession_SavesNothing()
+        Dim booking As Booking = Db.Book(Today, 1)
+        Assert.Equal("Session Expired", New Browser().Method("ConfimPreOP", New With {.PtNo = booking.PtNo, .TbSlno = booking.TbSlno}))
+        Assert.Equal(1L, Db.Query("select count(*) from theatre_time_path where tb_slno = @p0", CInt(booking.TbSlno)))
+    End Sub
+
+    <Fact>
     Public Sub Refresh_ReloadsTheList()
         Dim page As Browser = Browser.SignIn()
         Dim booking As Booking = Db.Book(Today, 1)
