@@ -316,9 +316,7 @@ Public Class InsideTheatreScreen
             Dim strFilter As String = " where upper(REPLACE(TDC_DESC, chr(32), '')) = 'PREOP' "
             Dim _ResultDt As DataTable = _TheaterBll.GetTheatreStatus(strFilter)
             If _ResultDt.Rows.Count > 0 Then StatusCode = _ResultDt.Rows(0)("TD_CODE").ToString()
-            Dim response As New Object()
-            response = New TheaterBLL().SavePre_OPTimePathEntry(PtNo, StatusCode, TbSlno)
-            Dim tmp As New GenFunction
+            Dim response As Object = _TheaterBll.SavePre_OPTimePathEntry(PtNo, StatusCode, TbSlno)
             If TypeOf response Is String Then
                 If response = "success" Then
                     Return "success"
@@ -343,9 +341,7 @@ Public Class InsideTheatreScreen
             Dim strFilter As String = " where upper(REPLACE(TDC_DESC, chr(32), '')) = 'ANESTHESIASTART' "
             Dim _ResultDt As DataTable = _TheaterBll.GetTheatreStatus(strFilter)
             If _ResultDt.Rows.Count > 0 Then StatusCode = _ResultDt.Rows(0)("TD_CODE").ToString()
-            Dim response As New Object()
-            response = New TheaterBLL().SaveAnesthesia_StartTimePathEntry(PtNo, StatusCode, TbSlno)
-            Dim tmp As New GenFunction
+            Dim response As Object = _TheaterBll.SaveAnesthesia_StartTimePathEntry(PtNo, StatusCode, TbSlno)
             If TypeOf response Is String Then
                 If response = "success" Then
                     Return "success"
@@ -370,9 +366,7 @@ Public Class InsideTheatreScreen
             Dim strFilter As String = " where upper(REPLACE(TDC_DESC, chr(32), '')) = 'SURGERYSTART' "
             Dim _ResultDt As DataTable = _TheaterBll.GetTheatreStatus(strFilter)
             If _ResultDt.Rows.Count > 0 Then StatusCode = _ResultDt.Rows(0)("TD_CODE").ToString()
-            Dim response As New Object()
-            response = New TheaterBLL().SaveSurgery_StartTimePathEntry(PtNo, StatusCode, TbSlno)
-            Dim tmp As New GenFunction
+            Dim response As Object = _TheaterBll.SaveSurgery_StartTimePathEntry(PtNo, StatusCode, TbSlno)
             If TypeOf response Is String Then
                 If response = "success" Then
                     Return "success"
@@ -396,9 +390,7 @@ Public Class InsideTheatreScreen
             Dim strFilter As String = " where upper(REPLACE(TDC_DESC, chr(32), '')) = 'SURGERYEND' "
             Dim _ResultDt As DataTable = _TheaterBll.GetTheatreStatus(strFilter)
             If _ResultDt.Rows.Count > 0 Then StatusCode = _ResultDt.Rows(0)("TD_CODE").ToString()
-            Dim response As New Object()
-            response = New TheaterBLL().SaveSurgery_EndTimePathEntry(PtNo, StatusCode, TbSlno)
-            Dim tmp As New GenFunction
+            Dim response As Object = _TheaterBll.SaveSurgery_EndTimePathEntry(PtNo, StatusCode, TbSlno)
             If TypeOf response Is String Then
                 If response = "success" Then
                     Return "success"
@@ -419,13 +411,10 @@ Public Class InsideTheatreScreen
         Try
             If Len(HttpContext.Current.Session("UserCode")) <= 0 Then Return "Session Expired"
             If New MenuBLL().GetUserMenuData(HttpContext.Current.Session("HoCode"), HttpContext.Current.Session("UserCode"), HttpContext.Current.Session("UserName"), "TH", "S", "").Select("CMENU_UNIQUEID='ALLOW_REVERT_STATUS'").Count = 0 Then Return "Failure"
-            Dim _TheaterBll As New TheaterBLL
             Dim strCurrentFileName As String = System.IO.Path.GetFileName(HttpContext.Current.Request.FilePath)
             Dim strlgnuser As String = HttpContext.Current.Session("UserCode")
             Dim strclientIPaddress As String = _genFn.GetClientIPAddress()
-            Dim response As New Object()
-            response = New TheaterBLL().SaveRevertReason_InsideTheatre(PtNo, RevertReason, TbSlno, strCurrentFileName, strlgnuser, strclientIPaddress)
-            Dim tmp As New GenFunction
+            Dim response As Object = New TheaterBLL().SaveRevertReason_InsideTheatre(PtNo, RevertReason, TbSlno, strCurrentFileName, strlgnuser, strclientIPaddress)
             If TypeOf response Is String Then
                 If response = "success" Then
                     Return "success"
