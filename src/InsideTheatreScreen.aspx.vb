@@ -84,14 +84,8 @@ Public Class InsideTheatreScreen
     Private Sub FillRepeater(Optional ByVal _filter As String = "")
 
         Dim _ResultDt As New DataTable
-        Dim _TheaterBll As New TheaterBLL
-        Dim genFn As New GenFunction
-        Dim objHsettings As HospitalSettingsDto
-        Dim objHsbll As SettingsBLL
         Dim objTheatreBLL As TheaterBLL
-        objHsbll = New SettingsBLL
         objTheatreBLL = New TheaterBLL
-        objHsettings = New HospitalSettingsDto
 
         Try
             Dim Fdt As DateTime
@@ -110,16 +104,9 @@ Public Class InsideTheatreScreen
             Dim _filter1 As String = "          and trunc(TBD_EDDDATE) between to_date('" + Fdt.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) + "','dd/MM/yyyy') and to_date(" & "'" + Tdt.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) & "','dd/MM/yyyy')"
             _ResultDt = objTheatreBLL.GetIP_INPatientList(_filter1.Trim)
 
-            Dim todatestr As String = DateTime.Today.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) + " 23:59:59"
-            Dim _DTTo As DateTime
-            genFn.ConvertToDate(todatestr, _DTTo, "dd/MM/yyyy HH:mm:ss")
-
-            objHsettings = objHsbll.GetHospitalSettings
-
 
             Dim _menuBLL As New MenuBLL
             Dim dtMenuDetails As DataTable
-            dtMenuDetails = New DataTable()
             dtMenuDetails = _menuBLL.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "TH", "S", "")
             If dtMenuDetails.Select("CMENU_UNIQUEID='ALLOW_REVERT_STATUS'").Count > 0 Then
                 hdnRevertRight.Value = "Y"
@@ -214,7 +201,6 @@ Public Class InsideTheatreScreen
     <WebMethod()> _
     Public Shared Function LoadAjax(ByVal paramData As Dictionary(Of String, String)) As String
 
-        Dim _labBll As New LabResultBLL
         Dim _resultDt As New DataTable
         Dim sb As New StringBuilder
         sb.Append("")

@@ -1,4 +1,0 @@
-Namespace Cylaza.Sysatro.CAS.Core
-    Public Class LabResultBLL
-    End Class
-End Namespace
