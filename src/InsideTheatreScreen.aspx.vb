@@ -101,8 +101,8 @@ Public Class InsideTheatreScreen
             End If
 
 
-            Dim _filter1 As String = "          and trunc(TBD_EDDDATE) between to_date('" + Fdt.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) + "','dd/MM/yyyy') and to_date(" & "'" + Tdt.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) & "','dd/MM/yyyy')"
-            _ResultDt = objTheatreBLL.GetIP_INPatientList(_filter1.Trim)
+            Dim _dateFilter As String = "          and trunc(TBD_EDDDATE) between to_date('" + Fdt.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) + "','dd/MM/yyyy') and to_date(" & "'" + Tdt.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture) & "','dd/MM/yyyy')"
+            _ResultDt = objTheatreBLL.GetIP_INPatientList(_dateFilter.Trim)
 
 
             Dim _menuBLL As New MenuBLL
